@@ -1,0 +1,41 @@
+''' <summary>
+''' Form1 as the program opens it, driven through its controls. Each message box that a click
+''' shows is closed by a timer and its caption recorded in Messages.
+''' </summary>
+Public Class Fenetre
+    Implements IDisposable
+
+    Public ReadOnly Form As New ApprouveDossier.Form1()
+    Public ReadOnly Messages As New List(Of String)
+
+    Public Sub New()
+        Form.Show()
+        Application.DoEvents()
+    End Sub
+
+    Public Function Controle(Of T As Control)(nom As String) As T
+        Return CType(Form.Controls(nom), T)
+    End Function
+
+    Public Sub Choisir(version As String)
+        Controle(Of ComboBox)("cmbChoixVersion").SelectedItem = version
+    End Sub
+
+    Public Sub Cliquer(nom As String)
+        Using minuteur As New Timer With {.Interval = 50}
+            AddHandler minuteur.Tick,
+                Sub()
+                    For Each boite As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot Form).ToList()
+                        Messages.Add(boite.Text)
+                        boite.Close()
+                    Next
+                End Sub
+            minuteur.Start()
+            Controle(Of Button)(nom).PerformClick()
+        End Using
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Dispose()
+    End Sub
+End Class
