@@ -35,6 +35,16 @@ Public Class Fenetre
         End Using
     End Sub
 
+    ''' <summary>Opens the window for this folder, picks the version, clicks, and returns the captions.</summary>
+    Public Shared Function Cliquer(version As String, dossier As String, bouton As String) As List(Of String)
+        Using fenetre As New Fenetre()
+            fenetre.Form.StrDossier = dossier
+            fenetre.Choisir(version)
+            fenetre.Cliquer(bouton)
+            Return fenetre.Messages
+        End Using
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
     End Sub
