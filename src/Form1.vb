@@ -171,15 +171,14 @@ L0:
         RegKey = Registry.CurrentUser.OpenSubKey(StrKeyGen, True)
 
         For i = 0 To 100
-            If CleExiste(StrKeyGen & "\Location" & i) = True Then
+            If Stoppeur = False AndAlso Not Registry.CurrentUser.OpenSubKey(StrKeyGen & "\Location" & i) Is Nothing Then
                 RegKey = Registry.CurrentUser.OpenSubKey(StrKeyGen & "\Location" & i, True)
                 If CStr(RegKey.GetValue("Path")) = StrDossier Then
                     CheminSuppr = RegKey.Name & "\" & RegKey.GetValue("Path")
                     Registry.CurrentUser.DeleteSubKey(StrKeyGen & "\Location" & i)
                     MsgBox("Clé [ " & CheminSuppr & " ] supprimée avec succès.", 0 + 64, "Désapprobation de dossier")
-                    ' Once this is set, CleExiste returns False for every later index, so one
-                    ' click deletes at most one LocationN. It also suppresses the absent message
-                    ' below.
+                    ' Once this is set, every later index is skipped, so one click deletes at
+                    ' most one LocationN. It also suppresses the absent message below.
                     Stoppeur = True
                 End If
             End If
