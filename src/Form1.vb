@@ -65,7 +65,10 @@ L0:
             ' True, so the next line exits before anything is written. Example: Location0 and
             ' Location1 exist and Location2 does not, so Location2 is created.
             If CleExiste(StrKeyGen & "\Location" & i) = True Then
-                If Stoppeur = True Then Exit Sub
+                If Stoppeur = True Then
+                    RegKey.Close()
+                    Exit Sub
+                End If
             Else
                 Exit For
             End If
@@ -102,6 +105,7 @@ L0:
         Dim RegKey As RegistryKey
         RegKey = Registry.CurrentUser.OpenSubKey(StrKey)
         If Not RegKey Is Nothing Then
+            RegKey.Close()
             Return True
         Else
             CleExiste = False
@@ -135,8 +139,10 @@ L0:
                     ValeurCleExiste = True
                     MsgBox("La valeur [" & RegKey.GetValue("Path") & "] existe déjà.", 48, "Clé existante")
                     Stoppeur = True
+                    RegKey.Close()
                     Exit Function
                 End If
+                RegKey.Close()
             End If
         Next
 
@@ -171,7 +177,10 @@ L0:
         RegKey = Registry.CurrentUser.OpenSubKey(StrKeyGen, True)
 
         For i = 0 To 100
-            If Stoppeur = False AndAlso Not Registry.CurrentUser.OpenSubKey(StrKeyGen & "\Location" & i) Is Nothing Then
+            ' Registry.GetValue gives Nothing when the LocationN key or its Path is absent, and
+            ' closes the key it opens.
+            If Stoppeur = False AndAlso Not Registry.GetValue(Registry.CurrentUser.Name & "\" & StrKeyGen & "\Location" & i, "Path", Nothing) Is Nothing Then
+                RegKey.Close()
                 RegKey = Registry.CurrentUser.OpenSubKey(StrKeyGen & "\Location" & i, True)
                 If CStr(RegKey.GetValue("Path")) = StrDossier Then
                     CheminSuppr = RegKey.Name & "\" & RegKey.GetValue("Path")
