@@ -48,10 +48,10 @@ L0:
                 StrKeyGen = "Software\Microsoft\Office\14.0\Access\Security\Trusted Locations"
             Case "2013"
                 StrKeyGen = "Software\Microsoft\Office\15.0\Access\Security\Trusted Locations"
-            Case 2016
+            Case "2016"
                 StrKeyGen = "Software\Microsoft\Office\16.0\Access\Security\Trusted Locations"
             Case Else
-                MsgBox("Choix de version d'Access non reconnu.", 0 + 16, "Utilitaire d'approbation VBA")
+                MsgBox("Choix de version d'Access non reconnu.", vbCritical, "Utilitaire d'approbation VBA")
                 Exit Sub
         End Select
 
@@ -83,7 +83,7 @@ L0:
         ' RegistryKey.Name holds the full path starting with HKEY_CURRENT_USER.
         CheminMiseAJour = RegKey.Name & "\" & RegKey.GetValue("Path")
         RegKey.Close()
-        MsgBox("Clé [ " & CheminMiseAJour & " ] crée avec succès.", 0 + 64, "Approbation de dossier")
+        MsgBox("Clé [ " & CheminMiseAJour & " ] crée avec succès.", vbInformation, "Approbation de dossier")
 
         Exit Sub
 L0:
@@ -137,7 +137,7 @@ L0:
             If Not RegKey Is Nothing Then
                 If CStr(RegKey.GetValue("Path")) = StrDossier Then
                     ValeurCleExiste = True
-                    MsgBox("La valeur [" & RegKey.GetValue("Path") & "] existe déjà.", 48, "Clé existante")
+                    MsgBox("La valeur [" & RegKey.GetValue("Path") & "] existe déjà.", vbExclamation, "Clé existante")
                     Stoppeur = True
                     RegKey.Close()
                     Exit Function
@@ -170,7 +170,7 @@ L0:
             Case "2016"
                 StrKeyGen = "Software\Microsoft\Office\16.0\Access\Security\Trusted Locations"
             Case Else
-                MsgBox("Choix de version d'Access non reconnu.", 0 + 16, "Utilitaire d'approbation VBA")
+                MsgBox("Choix de version d'Access non reconnu.", vbCritical, "Utilitaire d'approbation VBA")
                 Exit Sub
         End Select
 
@@ -185,7 +185,7 @@ L0:
                 If CStr(RegKey.GetValue("Path")) = StrDossier Then
                     CheminSuppr = RegKey.Name & "\" & RegKey.GetValue("Path")
                     Registry.CurrentUser.DeleteSubKey(StrKeyGen & "\Location" & i)
-                    MsgBox("Clé [ " & CheminSuppr & " ] supprimée avec succès.", 0 + 64, "Désapprobation de dossier")
+                    MsgBox("Clé [ " & CheminSuppr & " ] supprimée avec succès.", vbInformation, "Désapprobation de dossier")
                     ' Once this is set, every later index is skipped, so one click deletes at
                     ' most one LocationN. It also suppresses the absent message below.
                     Stoppeur = True
@@ -194,7 +194,7 @@ L0:
         Next
         RegKey.Close()
         If Stoppeur <> True Then
-            MsgBox("Clé pour [ " & StrDossier & " ] absente.", 48, "Désapprobation de dossier")
+            MsgBox("Clé pour [ " & StrDossier & " ] absente.", vbExclamation, "Désapprobation de dossier")
         End If
 
         Exit Sub
