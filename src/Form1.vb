@@ -129,9 +129,9 @@ L0:
 
         ' This drops the last segment: "...\Trusted Locations\Location3" gives "...\Trusted
         ' Locations".
-        Dim iDeuxiemeSlash As Integer = InStrRev(StrKey, "\")
+        Dim iDernierSlash As Integer = InStrRev(StrKey, "\")
 
-        Dim StrValeurKey As String = Mid(StrKey, 1, iDeuxiemeSlash - 1)
+        Dim StrValeurKey As String = Mid(StrKey, 1, iDernierSlash - 1)
         For iRegKey = 0 To 100
             RegKey = Registry.CurrentUser.OpenSubKey(StrValeurKey & "\Location" & iRegKey)
             If Not RegKey Is Nothing Then
